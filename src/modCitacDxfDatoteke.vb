@@ -2,7 +2,7 @@ Module modCitacDxfDatoteke
 
     ''' <summary>
     ''' Numbers rows across all entities of one read, starting at 1. It is reset to 0 when the read
-    ''' completes.
+    ''' ends, after an error too.
     ''' </summary>
     Private ID As Long = 0  '<long> identifikacijski broj
 
@@ -232,9 +232,6 @@ Module modCitacDxfDatoteke
 
             Next
 
-            'return: identifikacijski broj nazad na nulu
-            ID = 0
-
         Catch
 
             ' Any exception during the read lands here. Rows added before the error remain in
@@ -244,6 +241,11 @@ Module modCitacDxfDatoteke
             Dim gumbi As MessageBoxButtons = MessageBoxButtons.OK
             Dim ikona As MessageBoxIcon = MessageBoxIcon.Error
             MessageBox.Show(poruka, naslov, gumbi, ikona)
+
+        Finally
+
+            'return: identifikacijski broj nazad na nulu
+            ID = 0
 
         End Try
 

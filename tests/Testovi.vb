@@ -101,14 +101,14 @@ Public Class Testovi
     <Fact>
     Public Sub UcitavanjeCitaSamoEntitete()
         Using forma = Glavna()
+            ' A file that breaks off mid-read gives the error message, and the next read numbers from 1.
+            Dim los = Datoteka("los.dxf", "  0", "SECTION", "  2", "ENTITIES", "  0", "POINT", " 10", "1", " 20", "2", " 30", "3", "  0", "LINE", " 10")
+            Assert.Equal({forma.ProductName}, ZatvarajPoruke(Sub() citacDxfDatoteke(los)))
+            DataTable1.Clear()
             Assert.Equal({"Učitavanje DXF datoteke"}, Ucitaj(forma))
             Assert.Equal(redci, DataTable1.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(" ", r.ItemArray)))
             Assert.Same(forma.DataGridView1.DataSource.DataSource, DataTable1)
             Assert.True(forma.RastaviDXFDatotekuToolStripMenuItem.Enabled)
-            ' A file that cannot be read gives the error message and no rows.
-            DataTable1.Clear()
-            Assert.Equal({forma.ProductName}, ZatvarajPoruke(Sub() citacDxfDatoteke(Path.Combine(mapa, "nema.dxf"))))
-            Assert.Equal(0, DataTable1.Rows.Count)
         End Using
     End Sub
 
