@@ -79,6 +79,17 @@ Public Class Testovi
                               End Sub)
     End Function
 
+    ' The drawing with each value line that redci names replaced by its placeholder.
+    Private Shared Function Predlozak() As String()
+        Dim retci = crtez.ToArray()
+        For Each r In redci.Select(Function(red) red.Split(" "c))
+            For k = 0 To 2
+                retci(r(4 + k)) = "#REF_ID:" & r(0) & "_[" & "yxh"(k) & "]_#"
+            Next
+        Next
+        Return retci
+    End Function
+
     Private Function Ucitaj(forma As formGlavna) As List(Of String)
         Postavi(forma, "ulaznaDxfDatoteka", Datoteka("crtez.dxf", crtez))
         Return Pokreni(forma.BackgroundWorker1)
@@ -120,29 +131,21 @@ Public Class Testovi
             Assert.Equal({"Rastavljanje DXF datoteke"}, Pokreni(forma.BackgroundWorker2))
         End Using
         Assert.Equal(redci.Select(Function(r) String.Join(" ", r.Split(" "c).Take(4))), File.ReadAllLines(Path.Combine(mapa, "rad.txt")))
-        Dim predlozak = crtez.ToArray()
-        For Each r In redci.Select(Function(red) red.Split(" "c))
-            predlozak(r(4)) = "#REF_ID:" & r(0) & "_[y]_#"
-            predlozak(r(5)) = "#REF_ID:" & r(0) & "_[x]_#"
-            predlozak(r(6)) = "#REF_ID:" & r(0) & "_[h]_#"
-        Next
-        Assert.Equal(predlozak, File.ReadAllLines(Path.Combine(mapa, "rad.dxf_radni")))
+        Assert.Equal(Predlozak(), File.ReadAllLines(Path.Combine(mapa, "rad.dxf_radni")))
     End Sub
 
     <Fact>
     Public Sub SastavljanjePopunjavaPredlozak()
-        Dim predlozak = crtez.ToArray()
         Dim ocekivano = crtez.ToArray()
         Dim popis As New List(Of String)
         For Each r In redci.Select(Function(red) red.Split(" "c))
             popis.Add(r(0) & ";" & r(0) & "1;" & r(0) & "2;" & r(0) & "3")
             For k = 0 To 2
-                predlozak(r(4 + k)) = "#REF_ID:" & r(0) & "_[" & "yxh"(k) & "]_#"
                 ocekivano(r(4 + k)) = r(0) & (k + 1)
             Next
         Next
         Using forma = Glavna()
-            Postavi(forma, "dxf_radniDatoteka", Datoteka("rad.dxf_radni", predlozak))
+            Postavi(forma, "dxf_radniDatoteka", Datoteka("rad.dxf_radni", Predlozak()))
             Postavi(forma, "lstDatoteka", Datoteka("rad.lst", popis.ToArray()))
             Postavi(forma, "sastavljenaDxfDatoteka", Path.Combine(mapa, "novi.dxf"))
             Assert.Equal({"Pohrana DXF datoteke"}, Pokreni(forma.BackgroundWorker3))
