@@ -31,10 +31,9 @@ Module modRastavljanjeDatoteke
 
         'stvaranje radne datoteke sa REF_ID-ovima "izlazneRadneDatoteke.txt"
         'ovime se omogucuje kasnije uredjivanje te datoteke od strane korisnika
-        Dim radnaDatoteka_tekstualna As New System.IO.StreamWriter(izlazneRadneDatoteke & ".txt", True, System.Text.Encoding.Default)
+        Dim radnaDatoteka_tekstualna As New System.IO.StreamWriter(izlazneRadneDatoteke & ".txt", False, System.Text.Encoding.Default)
 
-        ' The writer opens in append mode, so an existing .txt keeps its old lines and the new
-        ' ones follow.
+        ' The writer overwrites an existing .txt, so it holds only this split's lines.
         Try
 
             For Each redak As String In temp_odrediste
@@ -50,9 +49,9 @@ Module modRastavljanjeDatoteke
 
         'stvaranje radne datoteke sa REF_ID-ovima "izlazneRadneDatoteke.dxf_radni"
         'ovime se omogucuje kasnije rekonstrukcija rastavljene datoteke << sastavljenaDatoteka.dxf
-        Dim radnaDatoteka_dxf_radni As New System.IO.StreamWriter(izlazneRadneDatoteke & ".dxf_radni", True, System.Text.Encoding.Default)
+        Dim radnaDatoteka_dxf_radni As New System.IO.StreamWriter(izlazneRadneDatoteke & ".dxf_radni", False, System.Text.Encoding.Default)
 
-        ' Also append mode: rerunning with the same name adds a second template after the first.
+        ' Also overwritten: rerunning with the same name leaves one template.
         Try
 
             For Each redak In temp_niz

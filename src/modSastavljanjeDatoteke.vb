@@ -76,9 +76,9 @@ Module modSastavljanjeDatoteke
         If modPublic.nastavi = True Then
 
             'stvaranje konacne DXF datoteke bez REF_ID-ova
-            Dim dxfDatoteka_konacna As New System.IO.StreamWriter(sastavljenaDxfDatoteka, True, System.Text.Encoding.Default)
+            Dim dxfDatoteka_konacna As New System.IO.StreamWriter(sastavljenaDxfDatoteka, False, System.Text.Encoding.Default)
 
-            ' Append mode: an existing target file gets the rebuilt drawing after its old content.
+            ' An existing target file is overwritten with the rebuilt drawing.
             Try
 
                 For Each redak In temp_niz

@@ -127,6 +127,9 @@ Public Class Testovi
     Public Sub RastavljanjePisePopisIPredlozak()
         Using forma = Glavna()
             Ucitaj(forma)
+            ' Files left from an earlier split are replaced, not appended to.
+            Datoteka("rad.txt", "staro")
+            Datoteka("rad.dxf_radni", "staro")
             Postavi(forma, "izlazneRadneDatoteke", Path.Combine(mapa, "rad"))
             Assert.Equal({"Rastavljanje DXF datoteke"}, Pokreni(forma.BackgroundWorker2))
         End Using
@@ -147,7 +150,8 @@ Public Class Testovi
         Using forma = Glavna()
             Postavi(forma, "dxf_radniDatoteka", Datoteka("rad.dxf_radni", Predlozak()))
             Postavi(forma, "lstDatoteka", Datoteka("rad.lst", popis.ToArray()))
-            Postavi(forma, "sastavljenaDxfDatoteka", Path.Combine(mapa, "novi.dxf"))
+            ' An existing target is replaced, not appended to.
+            Postavi(forma, "sastavljenaDxfDatoteka", Datoteka("novi.dxf", "staro"))
             Assert.Equal({"Pohrana DXF datoteke"}, Pokreni(forma.BackgroundWorker3))
             Assert.Equal(ocekivano, File.ReadAllLines(Path.Combine(mapa, "novi.dxf")))
             ' A list whose IDs do not start at 1 gives the error message and writes nothing.
