@@ -245,6 +245,12 @@ Private Sub formGlavna_Load() Handles MyBase.Load
         ' Choose what to do after the background operation completes.
         ukljuciGumbeIzbornike(True)
 
+        ' rastavljacDxfDatoteke catches nothing, so a failed read or write arrives in e.Error.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Greška pri rastavljanju " & ulaznaDxfDatoteka & " datoteke!" & vbNewLine & "Pritisni OK.", Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
+
         'stop stopewatch 'rastavljanje and display time
         Dim ts As TimeSpan = stopWatch_rastavljanje.Elapsed
         Dim ukudnoVrijeme As Double = ts.Hours * 3600 + ts.Minutes * 60 + ts.Seconds + Math.Round(ts.Milliseconds / 1000, 2)
@@ -332,7 +338,11 @@ Private Sub formGlavna_Load() Handles MyBase.Load
         ' Choose what to do after the background operation completes.
         ukljuciGumbeIzbornike(True)
 
-        If nastavi = True Then
+        ' An exception in sastavljacDxfDatoteke (e.g. a list row with fewer than four fields)
+        ' leaves nastavi True, so e.Error is checked first.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Greška pri sastavljanju " & sastavljenaDxfDatoteka & " datoteke!" & vbNewLine & "Pritisni OK.", Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf nastavi = True Then
             'stop stopewatch 'sastavljanje and display time
             Dim ts As TimeSpan = stopWatch_sastavljanje.Elapsed
             Dim ukudnoVrijeme As Double = ts.Hours * 3600 + ts.Minutes * 60 + ts.Seconds + Math.Round(ts.Milliseconds / 1000, 2)

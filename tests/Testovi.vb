@@ -132,6 +132,9 @@ Public Class Testovi
             Datoteka("rad.dxf_radni", "staro")
             Postavi(forma, "izlazneRadneDatoteke", Path.Combine(mapa, "rad"))
             Assert.Equal({"Rastavljanje DXF datoteke"}, Pokreni(forma.BackgroundWorker2))
+            ' A loaded file that is gone by the split gives the error message, not the success one.
+            Postavi(forma, "ulaznaDxfDatoteka", Path.Combine(mapa, "nema.dxf"))
+            Assert.Equal({forma.ProductName}, Pokreni(forma.BackgroundWorker2))
         End Using
         Assert.Equal(redci.Select(Function(r) String.Join(" ", r.Split(" "c).Take(4))), File.ReadAllLines(Path.Combine(mapa, "rad.txt")))
         Assert.Equal(Predlozak(), File.ReadAllLines(Path.Combine(mapa, "rad.dxf_radni")))
@@ -154,6 +157,9 @@ Public Class Testovi
             Postavi(forma, "sastavljenaDxfDatoteka", Datoteka("novi.dxf", "staro"))
             Assert.Equal({"Pohrana DXF datoteke"}, Pokreni(forma.BackgroundWorker3))
             Assert.Equal(ocekivano, File.ReadAllLines(Path.Combine(mapa, "novi.dxf")))
+            ' A row with too few fields gives the error message, not the success one.
+            Postavi(forma, "lstDatoteka", Datoteka("kratak.lst", "1;10"))
+            Assert.Equal({forma.ProductName}, Pokreni(forma.BackgroundWorker3))
             ' A list whose IDs do not start at 1 gives the error message and writes nothing.
             Dim greska = Path.Combine(mapa, "greska.dxf")
             Assert.Equal({forma.ProductName}, ZatvarajPoruke(Sub() sastavljacDxfDatoteke(Path.Combine(mapa, "rad.dxf_radni"), Datoteka("los.lst", popis.Skip(1).ToArray()), greska)))
