@@ -18,8 +18,8 @@ Public NotInheritable Class formODxfRastavljacu
         ' Verzija.Text is the format string, so version 2.3 gives "Verzija 2.3".
         Me.Verzija.Text = System.String.Format(Me.Verzija.Text, My.Application.Info.Version.Major, My.Application.Info.Version.Minor)
         Me.Izradio.Text = "Izradio: " & My.Application.Info.CompanyName
-        ' Start 9 is the length of "Izradio: ", so the link begins at the company name.
-        Me.Izradio.Links.Add(9, 11, "mailto:autor@autor.example?Subject=" & Me.ProductName & " v" & Me.ProductVersion)
+        ' Start 9 is the length of "Izradio: ", so the link covers the company name.
+        Me.Izradio.Links.Add(9, My.Application.Info.CompanyName.Length, "mailto:autor@autor.example?Subject=" & Me.ProductName & " v" & Me.ProductVersion)
         Me.Koristenje.Text = My.Application.Info.Trademark
         Me.Copyright.Text = My.Application.Info.Copyright
     End Sub
