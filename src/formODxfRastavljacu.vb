@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' About box whose labels are filled at load from the assembly attributes.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Help window whose text comes from resources and is styled at load by searching for exact
 ''' phrases.
