@@ -151,9 +151,9 @@ Private Sub formGlavna_Load() Handles MyBase.Load
         Dim ts As TimeSpan = stopWatch_ucitavanje.Elapsed
         ' Whole days of the span are not added. Milliseconds are rounded to two decimals, e.g. 1
         ' min 5 s 678 ms gives 60 + 5 + 0.68 = 65.68.
-        Dim ukudnoVrijeme As Double = ts.Hours * 3600 + ts.Minutes * 60 + ts.Seconds + Math.Round(ts.Milliseconds / 1000, 2)
+        Dim ukupnoVrijeme As Double = ts.Hours * 3600 + ts.Minutes * 60 + ts.Seconds + Math.Round(ts.Milliseconds / 1000, 2)
         MessageBox.Show("Učitavanje DXF datoteke završeno." & vbNewLine & _
-            "Vrijeme učitavanja: " & ukudnoVrijeme.ToString("0.00") & " s" & vbNewLine & _
+            "Vrijeme učitavanja: " & ukupnoVrijeme.ToString("0.00") & " s" & vbNewLine & _
             "Broj pronađenih koordinata: " & DataTable1.Rows.Count.ToString, _
             "Učitavanje DXF datoteke", _
             MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -253,9 +253,9 @@ Private Sub formGlavna_Load() Handles MyBase.Load
 
         'stop stopewatch 'rastavljanje and display time
         Dim ts As TimeSpan = stopWatch_rastavljanje.Elapsed
-        Dim ukudnoVrijeme As Double = ts.Hours * 3600 + ts.Minutes * 60 + ts.Seconds + Math.Round(ts.Milliseconds / 1000, 2)
+        Dim ukupnoVrijeme As Double = ts.Hours * 3600 + ts.Minutes * 60 + ts.Seconds + Math.Round(ts.Milliseconds / 1000, 2)
         MessageBox.Show("Rastavljanje DXF datoteke završeno." & vbNewLine & _
-            "Vrijeme rastavljanja: " & ukudnoVrijeme.ToString("0.00") & " s", _
+            "Vrijeme rastavljanja: " & ukupnoVrijeme.ToString("0.00") & " s", _
             "Rastavljanje DXF datoteke", _
             MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -345,9 +345,9 @@ Private Sub formGlavna_Load() Handles MyBase.Load
         ElseIf nastavi = True Then
             'stop stopewatch 'sastavljanje and display time
             Dim ts As TimeSpan = stopWatch_sastavljanje.Elapsed
-            Dim ukudnoVrijeme As Double = ts.Hours * 3600 + ts.Minutes * 60 + ts.Seconds + Math.Round(ts.Milliseconds / 1000, 2)
+            Dim ukupnoVrijeme As Double = ts.Hours * 3600 + ts.Minutes * 60 + ts.Seconds + Math.Round(ts.Milliseconds / 1000, 2)
             MessageBox.Show("Sastavljanje DXF datoteke završeno." & vbNewLine & _
-                "Vrijeme sastavljanja: " & ukudnoVrijeme.ToString("0.00") & " s", _
+                "Vrijeme sastavljanja: " & ukupnoVrijeme.ToString("0.00") & " s", _
                 "Pohrana DXF datoteke", _
                 MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
