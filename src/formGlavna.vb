@@ -165,16 +165,16 @@ Private Sub formGlavna_Load() Handles MyBase.Load
             'rutina koja omogućava kreiranje izlaznih datoteka
 
             'dohvat imena datoteke uz provjeru
-            Dim dijalogckiOkvirDLL As New SaveFileDialog()
-            dijalogckiOkvirDLL.Filter = "Predefinirano (*.txt  +  *.dxf_radni)|*.*"
-            dijalogckiOkvirDLL.RestoreDirectory = False 'False -> vraća se na zadnji direktorij s kojeg je ucitana datoteka
+            Dim dijalogckiOkvirRadneDatoteke As New SaveFileDialog()
+            dijalogckiOkvirRadneDatoteke.Filter = "Predefinirano (*.txt  +  *.dxf_radni)|*.*"
+            dijalogckiOkvirRadneDatoteke.RestoreDirectory = False 'False -> vraća se na zadnji direktorij s kojeg je ucitana datoteka
             ' The chosen name is a base name to which .txt and .dxf_radni are appended, so the
             ' dialog could only check the typed name. The check for both files is done below.
-            dijalogckiOkvirDLL.OverwritePrompt = False 'False -> ne provjerava se prilikom spremanja datoteka (zbog oba imena datoteka)
-            If dijalogckiOkvirDLL.ShowDialog = Windows.Forms.DialogResult.OK Then
+            dijalogckiOkvirRadneDatoteke.OverwritePrompt = False 'False -> ne provjerava se prilikom spremanja datoteka (zbog oba imena datoteka)
+            If dijalogckiOkvirRadneDatoteke.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ukljuciGumbeIzbornike(False)
 
-                izlazneRadneDatoteke = dijalogckiOkvirDLL.FileName
+                izlazneRadneDatoteke = dijalogckiOkvirRadneDatoteke.FileName
 
                 'obriši postojeće datoteke
                 If System.IO.File.Exists(izlazneRadneDatoteke & ".txt") = True Or _
@@ -276,20 +276,20 @@ Private Sub formGlavna_Load() Handles MyBase.Load
 
 
             'dohvat imena datoteke uz provjeru
-            Dim dijalogckiOkvirDLL As New SaveFileDialog()
-            dijalogckiOkvirDLL.Filter = "DXF datoteka (*.dxf)|*.dxf"
-            dijalogckiOkvirDLL.RestoreDirectory = False 'False -> vraća se na zadnji direktorij s kojeg je ucitana datoteka
+            Dim dijalogckiOkvirSastavljenaDxf As New SaveFileDialog()
+            dijalogckiOkvirSastavljenaDxf.Filter = "DXF datoteka (*.dxf)|*.dxf"
+            dijalogckiOkvirSastavljenaDxf.RestoreDirectory = False 'False -> vraća se na zadnji direktorij s kojeg je ucitana datoteka
 
             ' AndAlso stops at the first cancelled dialog, so the later dialogs are not shown.
             If dijalogckiOkvirDxfRadni.ShowDialog = Windows.Forms.DialogResult.OK AndAlso _
                 dijalogckiOkvirLst.ShowDialog = Windows.Forms.DialogResult.OK AndAlso _
-                dijalogckiOkvirDLL.ShowDialog = Windows.Forms.DialogResult.OK _
+                dijalogckiOkvirSastavljenaDxf.ShowDialog = Windows.Forms.DialogResult.OK _
                 Then
                 ukljuciGumbeIzbornike(False)
 
                 dxf_radniDatoteka = dijalogckiOkvirDxfRadni.FileName
                 lstDatoteka = dijalogckiOkvirLst.FileName
-                sastavljenaDxfDatoteka = dijalogckiOkvirDLL.FileName
+                sastavljenaDxfDatoteka = dijalogckiOkvirSastavljenaDxf.FileName
 
                 'obriši postojeće datoteke
                 If System.IO.File.Exists(sastavljenaDxfDatoteka) = True Then
