@@ -15,7 +15,7 @@ Module modCitacDxfDatoteke
         Try
 
             'brojac elemenata u nizu  << velicina <integer> niza
-            Dim temp_niza = System.IO.File.ReadAllLines(ulaznaDxfDatoteka, System.Text.Encoding.Default).ToArray()
+            Dim temp_niza = System.IO.File.ReadAllLines(ulaznaDxfDatoteka, System.Text.Encoding.Default)
             Dim temp_niza_gornja_granica As Integer = temp_niza.GetUpperBound(0)
 
             'varijabla koja cita poziciju pocetka mjesta sakupljanja informacija << idt <long> index detekcije

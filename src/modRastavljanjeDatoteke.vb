@@ -7,7 +7,7 @@ Module modRastavljanjeDatoteke
     Sub rastavljacDxfDatoteke(ByVal ulaznaDxfDatoteka As String, ByVal izlazneRadneDatoteke As String)
 
         'ucitavanje ulaznog DXF-a
-        Dim temp_niz = System.IO.File.ReadAllLines(ulaznaDxfDatoteka, System.Text.Encoding.Default).ToArray()
+        Dim temp_niz = System.IO.File.ReadAllLines(ulaznaDxfDatoteka, System.Text.Encoding.Default)
 
         'formiraje medu-niza koji ce prikazivati tekstualnu (.txt) datoteku REF_ID-ova i vrijednosti pojedinog REF_ID-a
         Dim temp_odrediste As New ArrayList

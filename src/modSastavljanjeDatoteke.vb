@@ -7,13 +7,13 @@ Module modSastavljanjeDatoteke
     Sub sastavljacDxfDatoteke(ByVal dxf_radniDatoteka As String, ByVal lstDatoteka As String, ByVal sastavljenaDxfDatoteka As String)
 
         'ucitavanje DXF datoteke u memoriju << temp_niz
-        Dim temp_niz = System.IO.File.ReadAllLines(dxf_radniDatoteka, System.Text.Encoding.Default).ToArray()
+        Dim temp_niz = System.IO.File.ReadAllLines(dxf_radniDatoteka, System.Text.Encoding.Default)
 
         'temp_niz_gornja_granica << velicina <integer> niza radne datoteke
         Dim temp_niz_gornja_granica = temp_niz.GetUpperBound(0)
 
         'ucitavanje LST datoteke u memoriju >> lstDatoteka splitan na ";" i spremljen u drugi temp_niz << lst_temp_grupa = splitan <string> niz lst datoteke
-        Dim lst_temp_grupa = From redak In System.IO.File.ReadAllLines(lstDatoteka, System.Text.Encoding.Default) Select redak.Split(";"c).ToArray()
+        Dim lst_temp_grupa = From redak In System.IO.File.ReadAllLines(lstDatoteka, System.Text.Encoding.Default) Select redak.Split(";"c)
 
         'REF_ID << idz <long> number datoteke
         Dim idz As Long = 1
