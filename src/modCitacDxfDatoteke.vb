@@ -236,11 +236,7 @@ Module modCitacDxfDatoteke
 
             ' Any exception during the read lands here. Rows added before the error remain in
             ' DataTable1.
-            Dim poruka As String = "Greška pri čitanju " & ulaznaDxfDatoteka & " datoteke!" & vbNewLine & "Pritisni OK."
-            Dim naslov As String = formGlavna.ProductName
-            Dim gumbi As MessageBoxButtons = MessageBoxButtons.OK
-            Dim ikona As MessageBoxIcon = MessageBoxIcon.Error
-            MessageBox.Show(poruka, naslov, gumbi, ikona)
+            MessageBox.Show("Greška pri čitanju " & ulaznaDxfDatoteka & " datoteke!" & vbNewLine & "Pritisni OK.", formGlavna.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
 

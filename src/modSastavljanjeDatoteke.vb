@@ -57,11 +57,7 @@ Module modSastavljanjeDatoteke
             Else
 
                 'GREŠKA
-                Dim poruka As String = "Greška pri sastavljanju " & sastavljenaDxfDatoteka & " datoteke!" & vbNewLine & "Pritisni OK."
-                Dim naslov As String = formGlavna.ProductName
-                Dim gumbi As MessageBoxButtons = MessageBoxButtons.OK
-                Dim ikona As MessageBoxIcon = MessageBoxIcon.Error
-                MessageBox.Show(poruka, naslov, gumbi, ikona)
+                MessageBox.Show("Greška pri sastavljanju " & sastavljenaDxfDatoteka & " datoteke!" & vbNewLine & "Pritisni OK.", formGlavna.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Stops the output file from being written.
                 modPublic.nastavi = False
                 Exit For
