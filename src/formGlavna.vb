@@ -179,11 +179,9 @@ Private Sub formGlavna_Load() Handles MyBase.Load
                 'obriši postojeće datoteke
                 If System.IO.File.Exists(izlazneRadneDatoteke & ".txt") = True Or _
                     System.IO.File.Exists(izlazneRadneDatoteke & ".dxf_radni") = True Then
-                    Dim result As Integer = MessageBox.Show("File " & System.IO.Path.GetFullPath(izlazneRadneDatoteke) & ".txt (or " & System.IO.Path.GetFileName(izlazneRadneDatoteke) & ".dxf_radni) already exists." & vbNewLine & _
+                    Dim result As DialogResult = MessageBox.Show("File " & System.IO.Path.GetFullPath(izlazneRadneDatoteke) & ".txt (or " & System.IO.Path.GetFileName(izlazneRadneDatoteke) & ".dxf_radni) already exists." & vbNewLine & _
                        "Do you want to replace it?", "Save As", _
                        MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-                    ' MessageBox.Show returns a DialogResult, held here as Integer and compared
-                    ' with Yes.
                     If result = DialogResult.Yes Then
 
                         'obriši txt datoteku ali samo ako NIJE read only attribut
