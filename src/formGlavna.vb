@@ -391,7 +391,7 @@ Private Sub formGlavna_Load() Handles MyBase.Load
         formODxfRastavljacu.ShowDialog()
     End Sub
 
-    Private Sub UčitajDXFDatotekuToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles UcitajDXFDatotekuToolStripMenuItem.Click
+    Private Sub UcitajDXFDatotekuToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles UcitajDXFDatotekuToolStripMenuItem.Click
         ' The click handlers do not use sender or e, so Nothing can be passed.
         gumb_ucitajDxfDatoteku_Click(Nothing, Nothing)
     End Sub
